@@ -158,7 +158,7 @@ Public Class Form1
                 End Try
             End If
         Catch e1 As Exception
-            MsgBox("Drive " & delValue & " does not eist")
+            MsgBox("Drive " & delValue & " does not exist")
         End Try
     End Sub
 

@@ -61,4 +61,126 @@ Public Class Form1Tests
         Assert.Equal("Spring Appeal", shownDrive)
         Assert.Equal({"Commit changes to database?"}, boxes.Shown)
     End Sub
+
+    <Fact>
+    Public Sub NextStepsThroughAndWrapsToTheFirst()
+        Open()
+        Press("btnNext")
+        Assert.Equal("2", Box("txtDriveNo"))
+        Press("btnNext")
+        Press("btnNext")
+        Assert.Equal("Spring Appeal", Box("txtDriveName"))
+    End Sub
+
+    <Fact>
+    Public Sub ClearEmptiesTheBoxes()
+        Open()
+        Press("btnClear")
+        For Each name As String In {"txtDriveNo", "txtDriveName", "txtDriveChair", "txtYTDTotal", "txtLastYrTotal"}
+            Assert.Equal("", Box(name))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AddPutsANewDriveInTheTable()
+        Open()
+        Type("7", "Winter Ball", "Dee Ray", "300", "250")
+        Press("btnAdd")
+        Assert.Contains("7 Winter Ball", GridDrives())
+        Assert.Empty(boxes.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub AddRefusesAnExistingNumberAndBadData()
+        Open()
+        Type("2", "Copy", "Eve", "1", "1")
+        Press("btnAdd")
+        Type("8", "Bad", "Eve", "lots", "1")
+        Press("btnAdd")
+        Type("x", "Bad", "Eve", "1", "1")
+        Press("btnAdd")
+        Assert.Equal({"Drive 2 already exists. Add cancelled.", "Invalid data. Add cancelled", "Invalid data. Add cancelled"}, boxes.Shown)
+        Assert.Equal({"1 Spring Appeal", "2 Summer Fair", "3 Autumn Gala"}, GridDrives())
+    End Sub
+
+    <Fact>
+    Public Sub FindShowsTheDriveOrSaysItDoesNotExist()
+        Open()
+        Type("3")
+        Press("btnFind")
+        Assert.Equal("Carla Diaz", Box("txtDriveChair"))
+        Type("42")
+        Press("btnFind")
+        Assert.Equal({"Drive 42 does not exist"}, boxes.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub RemoveAsksThenTakesTheDriveOut()
+        Open()
+        Type("2")
+        boxes.Answer = DialogResult.No
+        Press("btnRemove")
+        Assert.Equal("Summer Fair", Box("txtDriveName"))
+        boxes.Answer = DialogResult.Yes
+        Press("btnRemove")
+        Assert.Equal("", Box("txtDriveName"))
+        Type("42")
+        Press("btnRemove")
+        Assert.Equal({"Delete this record?", "Delete this record?", "Drive 42 does not exist"}, boxes.Shown)
+        Assert.Equal({"1 Spring Appeal", "3 Autumn Gala"}, GridDrives())
+    End Sub
+
+    <Fact>
+    Public Sub UpdateChangesTheRow()
+        Open()
+        Type("2")
+        Press("btnFind")
+        form.Controls("txtDriveName").Text = "Summer Party"
+        Press("btnUpdate")
+        Assert.Equal({"Make changes to this record?"}, boxes.Shown)
+        Assert.Equal({"1 Spring Appeal", "2 Summer Party", "3 Autumn Gala"}, GridDrives())
+    End Sub
+
+    <Fact>
+    Public Sub UpdateWithBadDataKeepsTheOldValues()
+        Open()
+        Type("3", "Renamed", "Zed", "none", "5")
+        Press("btnUpdate")
+        Assert.Equal({"Make changes to this record?", "Invalid data. Update cancelled"}, boxes.Shown)
+        Press("btnFind")
+        Assert.Equal({"Autumn Gala", "Carla Diaz", "2200", "2050.25"}, {Box("txtDriveName"), Box("txtDriveChair"), Box("txtYTDTotal"), Box("txtLastYrTotal")})
+    End Sub
+
+    <Fact>
+    Public Sub ChangeTheDatabaseWritesAddedEditedAndRemovedDrives()
+        Open()
+        Type("7", "Winter Ball", "Dee Ray", "300", "250")
+        Press("btnAdd")
+        Type("1", "Spring Dance", "Ann Lee", "1500", "1200")
+        Press("btnUpdate")
+        Type("2")
+        Press("btnRemove")
+        Press("btnChange")
+        Open()
+        Assert.Equal({"1 Spring Dance", "3 Autumn Gala", "7 Winter Ball"}, GridDrives())
+    End Sub
+
+    <Fact>
+    Public Sub CloseWritesTheChangesOnlyWhenAskedTo()
+        Open()
+        Dim before As Byte() = IO.File.ReadAllBytes(dbFile)
+        Type("2")
+        Press("btnRemove")
+        boxes.Answer = DialogResult.No
+        form.Close()
+        Assert.Equal(before, IO.File.ReadAllBytes(dbFile))
+        boxes.Answer = DialogResult.Yes
+        Open()
+        Type("2")
+        Press("btnRemove")
+        form.Close()
+        Open()
+        Assert.Equal({"1 Spring Appeal", "3 Autumn Gala"}, GridDrives())
+        Assert.Equal({"Delete this record?", "Commit changes to database?", "Delete this record?", "Commit changes to database?"}, boxes.Shown)
+    End Sub
 End Class
