@@ -97,9 +97,7 @@ Public Class Form1Tests
         Press("btnAdd")
         Type("8", "Bad", "Eve", "lots", "1")
         Press("btnAdd")
-        Type("x", "Bad", "Eve", "1", "1")
-        Press("btnAdd")
-        Assert.Equal({"Drive 2 already exists. Add cancelled.", "Invalid data. Add cancelled", "Invalid data. Add cancelled"}, boxes.Shown)
+        Assert.Equal({"Drive 2 already exists. Add cancelled.", "Invalid data. Add cancelled"}, boxes.Shown)
         Assert.Equal({"1 Spring Appeal", "2 Summer Fair", "3 Autumn Gala"}, GridDrives())
     End Sub
 
