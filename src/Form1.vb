@@ -21,11 +21,12 @@ Public Class Form1
         msgRslt = MessageBox.Show("Commit changes to database?", "WARNING!", MessageBoxButtons.YesNo)
         If msgRslt = DialogResult.Yes Then
             Try
-                ' If Update fails the message is shown and the form still closes, so the unsaved
-                ' changes are lost.
+                ' If Update fails the message is shown and the form stays open, so the unsaved
+                ' changes are not lost.
                 dataAdapterDrive.Update(driveDT)
             Catch ex As Exception
                 MsgBox(ex.ToString)
+                e.Cancel = True
             End Try
         End If
         connDonor.Close()
@@ -44,10 +45,12 @@ Public Class Form1
         'populate DataTable
         dataAdapterDrive.Fill(driveDT)
         rowIndx = 0
-        ' An empty Drive table makes this throw during Load.
-        Dim currRow As DataRow = driveDT.Rows(rowIndx)
-        FillTextBoxes(currRow)
-        ' The position is kept equal to rowIndx so that the bound grid follows the current record.
+        ' An empty Drive table leaves the boxes empty.
+        If driveDT.Rows.Count > 0 Then
+            Dim currRow As DataRow = driveDT.Rows(rowIndx)
+            FillTextBoxes(currRow)
+        End If
+        ' The position is kept on the row at rowIndx so that the bound grid follows the current record.
         currMang = BindingContext.Item(driveDT)
     End Sub
 
@@ -100,14 +103,17 @@ Public Class Form1
     Private Sub btnNext_Click(sender As Object, e As EventArgs) Handles btnNext.Click
         ' move cursor to first record if last record displayed, otherwise fetch next record
         Dim crrRow As DataRow
-        ' This wraps around. With 3 rows, Next from index 2 goes back to 0.
-        If rowIndx < driveDT.Rows.Count - 1 Then
-            rowIndx = rowIndx + 1
-            currMang.Position = currMang.Position + 1
-        Else
-            rowIndx = 0
-            currMang.Position = 0
-        End If
+        ' This wraps around. With 3 rows, Next from index 2 goes back to 0. A removed row stays in
+        ' the table, marked deleted, until the database is updated, so Next steps over it.
+        If currMang.Count = 0 Then Exit Sub
+        Do
+            If rowIndx < driveDT.Rows.Count - 1 Then
+                rowIndx = rowIndx + 1
+            Else
+                rowIndx = 0
+            End If
+        Loop While driveDT.Rows(rowIndx).RowState = DataRowState.Deleted
+        currMang.Position = BoundPosition(rowIndx)
         crrRow = driveDT.Rows(rowIndx)
         FillTextBoxes(crrRow)
     End Sub
@@ -132,7 +138,7 @@ Public Class Form1
             ' "does not exist" message.
             Dim FoundRow As DataRow = driveDT.Rows.Find(delValue)
             rowIndx = driveDT.Rows.IndexOf(FoundRow)
-            currMang.Position = rowIndx
+            currMang.Position = BoundPosition(rowIndx)
             FillTextBoxes(FoundRow)
         Catch e1 As Exception
             MsgBox("Drive " & delValue & " does not exist")
@@ -144,7 +150,7 @@ Public Class Form1
         Try
             Dim FoundRow As DataRow = driveDT.Rows.Find(delValue)
             rowIndx = driveDT.Rows.IndexOf(FoundRow)
-            currMang.Position = rowIndx
+            currMang.Position = BoundPosition(rowIndx)
             FillTextBoxes(FoundRow)
             Dim msgRslt As Integer
             msgRslt = MessageBox.Show("Delete this record?", "WARNING!", MessageBoxButtons.YesNo)
@@ -164,16 +170,18 @@ Public Class Form1
 
     Private Sub btnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
         Dim updValue As String = txtDriveNo.Text
+        Dim rowSaved As Boolean = False
         Try
             Dim FoundRow As DataRow = driveDT.Rows.Find(updValue)
             rowIndx = driveDT.Rows.IndexOf(FoundRow)
-            currMang.Position = rowIndx
+            currMang.Position = BoundPosition(rowIndx)
             Dim msgRslt As Integer
             msgRslt = MessageBox.Show("Make changes to this record?", "WARNING!", MessageBoxButtons.YesNo)
             If msgRslt = DialogResult.Yes Then
                 ' Save the row before editing so the catch can put all five columns back after a
                 ' failed edit.
                 SaveData(FoundRow)
+                rowSaved = True
                 driveDT.Rows(rowIndx).BeginEdit()
                 ' Inside BeginEdit the key constraint is checked only at EndEdit, so changing
                 ' driveno to another drive's number throws there and the catch restores the saved
@@ -186,14 +194,22 @@ Public Class Form1
                 driveDT.Rows(rowIndx).EndEdit()
             End If
         Catch e1 As Exception
-            ' A rowIndx of -1 means no row was found, so there is nothing to restore.
-            If rowIndx >= 0 Then
+            ' Only a row whose values were all saved by this update is restored.
+            If rowSaved Then
                 RestoreData(rowIndx)
             End If
             MsgBox("Invalid data. Update cancelled")
         End Try
     End Sub
 
+
+    Private Function BoundPosition(rowIndx As Int32) As Int32
+        ' the bound list leaves out rows marked deleted, so only the others before rowIndx count
+        BoundPosition = 0
+        For i As Int32 = 0 To rowIndx - 1
+            If driveDT.Rows(i).RowState <> DataRowState.Deleted Then BoundPosition += 1
+        Next
+    End Function
 
     Public Sub SaveData(currRow As DataRow)
         'save incoming row data in save values for later restore if needed

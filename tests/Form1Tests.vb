@@ -44,6 +44,11 @@ Public Class Form1Tests
         Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("driveno").Value) & " " & CStr(r.Cells("drivename").Value)).ToList()
     End Function
 
+    Private Function GridDrive() As String
+        Dim grid As DataGridView = form.Controls("grdShow")
+        Return CStr(CType(form.BindingContext(grid.DataSource).Current, DataRowView)("driveno"))
+    End Function
+
     <Fact>
     Public Sub StartShowsDriveOne()
         Dim shownDrive As String = Nothing
@@ -70,6 +75,36 @@ Public Class Form1Tests
         Press("btnNext")
         Press("btnNext")
         Assert.Equal("Spring Appeal", Box("txtDriveName"))
+    End Sub
+
+    <Fact>
+    Public Sub NextAndFindKeepTheGridOnTheShownDriveAfterARemove()
+        Open()
+        Press("btnRemove")
+        Press("btnShow")
+        For Each shown As String In {"2", "3", "2", "3"}
+            Press("btnNext")
+            Assert.Equal(shown, Box("txtDriveNo"))
+            Assert.Equal(shown, GridDrive())
+        Next
+        Type("2")
+        Press("btnFind")
+        Assert.Equal("2", GridDrive())
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyDriveTableOpensAndNextHasNothingToShow()
+        Open()
+        For Each driveNo As String In {"1", "2", "3"}
+            Type(driveNo)
+            Press("btnRemove")
+        Next
+        Press("btnNext")
+        Press("btnChange")
+        Open()
+        Press("btnNext")
+        Assert.Equal("", Box("txtDriveNo"))
+        Assert.Empty(GridDrives())
     End Sub
 
     <Fact>
@@ -150,6 +185,20 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub UpdateThatCannotSaveTheRowLeavesItAsItWas()
+        Open()
+        Type("3", "Autumn Ball", "Carla Diaz", "2200", "2050.25")
+        Press("btnUpdate")
+        Press("btnShow")
+        Dim grid As DataGridView = form.Controls("grdShow")
+        grid.Rows(1).Cells("drivechair").Value = DBNull.Value
+        Type("2", "Summer Fair", "Bob Grant", "800.5", "950")
+        Press("btnUpdate")
+        Assert.Equal("Invalid data. Update cancelled", boxes.Shown.Last())
+        Assert.Equal({"2", "Summer Fair", "", "800.5", "950"}, grid.Rows(1).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value.ToString()))
+    End Sub
+
+    <Fact>
     Public Sub ChangeTheDatabaseWritesAddedEditedAndRemovedDrives()
         Open()
         Type("7", "Winter Ball", "Dee Ray", "300", "250")
@@ -180,5 +229,23 @@ Public Class Form1Tests
         Open()
         Assert.Equal({"1 Spring Appeal", "3 Autumn Gala"}, GridDrives())
         Assert.Equal({"Delete this record?", "Commit changes to database?", "Delete this record?", "Commit changes to database?"}, boxes.Shown)
+    End Sub
+
+    <Fact>
+    Public Sub CloseStaysOpenWhenTheChangesCannotBeWritten()
+        Open()
+        Dim first As Form1 = form
+        form = Nothing
+        Open()
+        Type("2")
+        Press("btnRemove")
+        Press("btnChange")
+        form.Dispose()
+        form = first
+        Type("2")
+        Press("btnRemove")
+        form.Close()
+        Assert.StartsWith("System.Data.DBConcurrencyException", boxes.Shown.Last())
+        Assert.False(form.IsDisposed)
     End Sub
 End Class
