@@ -102,7 +102,7 @@ Public Class Form1
 
     Private Sub btnNext_Click(sender As Object, e As EventArgs) Handles btnNext.Click
         ' move cursor to first record if last record displayed, otherwise fetch next record
-        Dim crrRow As DataRow
+        Dim currRow As DataRow
         ' This wraps around. With 3 rows, Next from index 2 goes back to 0. A removed row stays in
         ' the table, marked deleted, until the database is updated, so Next steps over it.
         If currMang.Count = 0 Then Exit Sub
@@ -114,8 +114,8 @@ Public Class Form1
             End If
         Loop While driveDT.Rows(rowIndx).RowState = DataRowState.Deleted
         currMang.Position = BoundPosition(rowIndx)
-        crrRow = driveDT.Rows(rowIndx)
-        FillTextBoxes(crrRow)
+        currRow = driveDT.Rows(rowIndx)
+        FillTextBoxes(currRow)
     End Sub
 
     Private Sub btnClear_Click(sender As Object, e As EventArgs) Handles btnClear.Click
@@ -131,17 +131,17 @@ Public Class Form1
     End Sub
 
     Private Sub btnFind_Click(sender As Object, e As EventArgs) Handles btnFind.Click
-        Dim delValue As String = txtDriveNo.Text
+        Dim findValue As String = txtDriveNo.Text
         Try
             ' Find works only because FillSchema set the primary key on driveno. When no row
             ' matches it returns Nothing, and FillTextBoxes then throws, which is what reaches the
             ' "does not exist" message.
-            Dim FoundRow As DataRow = driveDT.Rows.Find(delValue)
+            Dim FoundRow As DataRow = driveDT.Rows.Find(findValue)
             rowIndx = driveDT.Rows.IndexOf(FoundRow)
             currMang.Position = BoundPosition(rowIndx)
             FillTextBoxes(FoundRow)
         Catch e1 As Exception
-            MsgBox("Drive " & delValue & " does not exist")
+            MsgBox("Drive " & findValue & " does not exist")
         End Try
     End Sub
 
